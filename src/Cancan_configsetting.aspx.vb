@@ -57,7 +57,7 @@ Partial Public Class Cancan_configsetting
             strBuild.Append("<td>" & dt.Rows(i)("DisplayName") & "</td>")
             strBuild.Append("<td>" & dt.Rows(i)("PaymentGateway") & "</td>")
             strBuild.Append("<td style=""text-align: center;"">" & dt.Rows(i)("Currency") & "</td>")
-            strBuild.Append("<td style=""text-align: center;""><a href=""cancan_paymentconfig.aspx?PayTypeID=" & dt.Rows(i)("PayTypeID") & """>edit</a></td>")
+            strBuild.Append("<td style=""text-align: center;""><a href=""cancan_paymentconfg.aspx?PayTypeID=" & dt.Rows(i)("PayTypeID") & """>edit</a></td>")
             strBuild.Append("</td>")
             strBuild.Append("</tr>")
         Next
@@ -65,6 +65,19 @@ Partial Public Class Cancan_configsetting
 
         spPaymentConfig.InnerHtml = strBuild.ToString
 
+    End Sub
+
+    Protected Sub cmdUpdateConfig_Click(sender As Object, e As EventArgs) Handles cmdUpdateConfig.Click
+        Dim strPaymentURL As String, strAPIKey As String
+        strPaymentURL = Trim(txtPaymentURL.Text)
+        strAPIKey = Trim(txtAPIKey.Text)
+        Try
+            BackOfficeSettingSQL.BackOfficeSettingSQL.UpdateCancanConfigSetting(dbUtil, objCnn, strPaymentURL, strAPIKey)
+        Catch ex As Exception
+            Response.Write(ex.ToString)
+            Return
+        End Try
+        Response.Redirect("Cancan_configsetting.aspx")
     End Sub
 
 End Class

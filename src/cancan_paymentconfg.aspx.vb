@@ -71,6 +71,6 @@ Partial Public Class cancan_paymentconfg
             Response.Write(ex.ToString)
             Return
         End Try
-        Response.Redirect("cancan_configsetting.aspx")
+        Response.Redirect("Cancan_configsetting.aspx")
     End Sub
 End Class
