@@ -22,6 +22,8 @@ Partial Public Class Cancan_configsetting
                 InitialCancanConfigSetting()
             End If
         Catch ex As Exception
+            Response.Write(ex.ToString)
+            Response.End()
         End Try
     End Sub
 
@@ -54,9 +56,9 @@ Partial Public Class Cancan_configsetting
             If IsDBNull(dt.Rows(i)("PaymentGateway")) Then dt.Rows(i)("PaymentGateway") = ""
             If IsDBNull(dt.Rows(i)("Currency")) Then dt.Rows(i)("Currency") = ""
             strBuild.Append("<tr><td>" & CStr(i + 1) & "</td>")
-            strBuild.Append("<td>" & dt.Rows(i)("DisplayName") & "</td>")
-            strBuild.Append("<td>" & dt.Rows(i)("PaymentGateway") & "</td>")
-            strBuild.Append("<td style=""text-align: center;"">" & dt.Rows(i)("Currency") & "</td>")
+            strBuild.Append("<td>" & Server.HtmlEncode(dt.Rows(i)("DisplayName")) & "</td>")
+            strBuild.Append("<td>" & Server.HtmlEncode(dt.Rows(i)("PaymentGateway")) & "</td>")
+            strBuild.Append("<td style=""text-align: center;"">" & Server.HtmlEncode(dt.Rows(i)("Currency")) & "</td>")
             strBuild.Append("<td style=""text-align: center;""><a href=""cancan_paymentconfg.aspx?PayTypeID=" & dt.Rows(i)("PayTypeID") & """>edit</a></td>")
             strBuild.Append("</td>")
             strBuild.Append("</tr>")

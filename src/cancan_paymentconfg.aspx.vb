@@ -38,6 +38,8 @@ Partial Public Class cancan_paymentconfg
                 InitialCancanPaymentSetting()
             End If
         Catch ex As Exception
+            Response.Write(ex.ToString)
+            Response.End()
         End Try
     End Sub
 
@@ -56,7 +58,7 @@ Partial Public Class cancan_paymentconfg
             txtPaymentGateway.Text = dt.Rows(0)("PaymentGateway")
             txtCurrency.Text = dt.Rows(0)("Currency")
         End If
-        lblHeader.Text = "Cancan Payment Setting : " & txtPayTypeName.Text
+        lblHeader.Text = "Cancan Payment Setting : " & Server.HtmlEncode(txtPayTypeName.Text)
         txtPaymentGateway.Focus()
     End Sub
 

@@ -50,7 +50,7 @@ Public Class SiteTests
 
     Private Shared Sub StorePayments()
         Sql("DELETE FROM CancanPaymentSetting")
-        Sql("INSERT INTO CancanPaymentSetting VALUES (901, 'Test QR', 'GW-A', 'THB'), (902, 'Test Card', NULL, 'USD')")
+        Sql("INSERT INTO CancanPaymentSetting VALUES (901, 'Test QR', 'GW-A', 'THB'), (902, 'Test Card', NULL, 'USD'), (903, 'Gift <Card>', 'A&B', 'THB')")
     End Sub
 
     <Theory>
@@ -70,6 +70,7 @@ Public Class SiteTests
         Assert.Equal("KEY-1", Fields(html)("txtAPIKey"))
         Assert.Contains("<tr><td>1</td><td>Test QR</td><td>GW-A</td><td style=""text-align: center;"">THB</td><td style=""text-align: center;""><a href=""cancan_paymentconfg.aspx?PayTypeID=901"">edit</a>", html)
         Assert.Contains("<tr><td>2</td><td>Test Card</td><td></td><td style=""text-align: center;"">USD</td>", html)
+        Assert.Contains("<tr><td>3</td><td>Gift &lt;Card&gt;</td><td>A&amp;B</td>", html)
     End Sub
 
     <Fact>
@@ -81,6 +82,16 @@ Public Class SiteTests
         html = GetPage("cancan_paymentconfg.aspx?PayTypeID=x901")
         Assert.Contains("Cancan Payment Setting : </span>", html)
         Assert.Equal({"", "", "-1"}, {Fields(html)("txtPayTypeName"), Fields(html)("txtPaymentGateway"), Fields(html)("cancanPayTypeID")})
+        Assert.Contains("Cancan Payment Setting : Gift &lt;Card&gt;</span>", GetPage("cancan_paymentconfg.aspx?PayTypeID=903"))
+        ' A failed load shows the error and no form that would store blanks over the payment.
+        Sql("RENAME TABLE CancanPaymentSetting TO CancanPaymentSettingAway")
+        Try
+            html = GetPage("cancan_paymentconfg.aspx?PayTypeID=901")
+        Finally
+            Sql("RENAME TABLE CancanPaymentSettingAway TO CancanPaymentSetting")
+        End Try
+        Assert.Contains("CancanPaymentSetting' doesn't exist", html)
+        Assert.DoesNotContain("cmdSubmit", html)
     End Sub
 
     <Fact>
